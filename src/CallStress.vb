@@ -6,7 +6,7 @@ Public Class CallStress
     Dim EndTime As DateTime
     Dim intError As Integer
     Dim Pause As String
-    Const ServiceServer As String = ""
+    Dim ServiceServer As String = My.Settings.ServiceServer
 
     Private Sub btnCallStress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCallStress.Click
         Dim TotalCall As Integer

@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("localhost:8080")>  _
+        Public ReadOnly Property ServiceServer() As String
+            Get
+                Return CType(Me("ServiceServer"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
