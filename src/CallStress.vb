@@ -10,8 +10,10 @@ Public Class CallStress
 
     Private Sub btnCallStress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCallStress.Click
         Dim TotalCall As Integer
-        ' A non-numeric entry throws here, before any thread starts.
-        TotalCall = txtCalls.Text
+        If Not Integer.TryParse(txtCalls.Text, TotalCall) OrElse TotalCall < 0 Then
+            lbWaitingTime.Text = "Calls must be a whole number, 0 or more."
+            Exit Sub
+        End If
         ' Slot 0 stays empty because the loop counts from 1.
         Dim TestThread(TotalCall) As Threading.Thread
         btnCalc.Visible = False
@@ -19,6 +21,7 @@ Public Class CallStress
         intDone = 0
         intError = 0
         StartTime = Now
+        EndTime = StartTime
         If rdbAsync.Checked Then
             strPageName = "AsyncPage.aspx"
         End If
@@ -44,7 +47,7 @@ Public Class CallStress
             Dim myRequest As HttpWebRequest
             myRequest = WebRequest.Create("http://" & ServiceServer & "/StressSite/" & strPageName & "?WaitTime=" & Pause)
             myRequest.GetResponse().Close()
-            ' Only successful calls set EndTime, so the reported time ends at the latest success.
+            ' Only successful calls set EndTime, so the reported time ends at the latest success, or is zero with none.
             EndTime = Now
         Catch
             Threading.Interlocked.Increment(intError)

@@ -80,6 +80,18 @@ Public Class CallStressTests
     End Sub
 
     <Fact>
+    Public Sub CallStressRefusesCallsThatAreNotAWholeNumberOfZeroOrMore()
+        Using form As New CallStress
+            form.Show()
+            For Each calls As String In {"abc", "", "-3"}
+                form.Controls("txtCalls").Text = calls
+                CType(form.Controls("btnCallStress"), Button).PerformClick()
+                Assert.Equal("Calls must be a whole number, 0 or more.", form.Controls("lbWaitingTime").Text)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ServerThatDoesNotAnswerCountsEveryCallAsError()
         Dim settings As ApplicationSettingsBase = CType(GetType(CallStress).Assembly.GetType("CallStressPage.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
         settings("ServiceServer") = "localhost:1"
@@ -87,6 +99,7 @@ Public Class CallStressTests
             Dim shown As String = Run("2", "1", False)
             Assert.StartsWith("Calls completed: 2,", shown)
             Assert.EndsWith(", Errors: 2", shown)
+            Assert.Equal(TimeSpan.Zero, TimeShown(shown))
         Finally
             settings("ServiceServer") = "localhost:8080"
         End Try
